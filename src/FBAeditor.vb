@@ -360,7 +360,7 @@ Public Class FBAeditor
         Dim resourceStream As Stream
         Dim lgntop As String
         Dim imageFilepath As String
-        imageFilepath = FBADirectorytext.Text & "\" & newpicturename
+        imageFilepath = Path.Combine(FBADirectorytext.Text, newpicturename)
 
         If My.Computer.FileSystem.FileExists(imageFilepath) Then
 
@@ -389,7 +389,7 @@ Public Class FBAeditor
                 If Not (resourceStream Is Nothing) Then
                     image = New Bitmap(resourceStream)
                     image.Save _
-                    (FBADirectorytext.Text & "\lgnemptytop.gif", Imaging.ImageFormat.Gif)
+                    (Path.Combine(FBADirectorytext.Text, "lgnemptytop.gif"), Imaging.ImageFormat.Gif)
 
                     resourceStream.Close()
                 End If
