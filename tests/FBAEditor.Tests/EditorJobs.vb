@@ -33,7 +33,6 @@ Public Class EditorJobs
         editor.Show()
         ChooseFolder(folder)
         Dim caption As String = Nothing
-        Dim message As Form = Nothing
         Answer(Sub(form)
                    caption = form.Text
                    form.DialogResult = DialogResult.OK
