@@ -44,12 +44,12 @@ Module Driver
         Return CType(form.Controls.Find(name, True)(0), T)
     End Function
 
-    ''' <summary>Answers the next modal dialog the program opens.</summary>
+    ''' <summary>Answers the next modal dialog the program opens; one already answered is closing.</summary>
     Public Sub Answer(reply As Action(Of Form))
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms
-                                       If open.Modal Then
+                                       If open.Modal AndAlso open.DialogResult = DialogResult.None Then
                                            timer.Stop()
                                            reply(open)
                                            Return
