@@ -76,6 +76,7 @@ Public Class FBAeditor
             ' because of On Error Resume Next.
             Entry = Dir(BrowseForFolder.SelectedPath & "\*.htm", FileAttribute.Directory)
             Dim I As Integer = 1
+            ReDim FBAfilescomboArray(50) ' Empty the pages of an earlier folder
             'Add all the files to an Array and a combo box
             Do While Len(Entry) > 0 And I < 101
                 If Not Entry = "." Or Entry = ".." Then

@@ -1,7 +1,6 @@
 Public Class ApplyPictureTests
     ''' <summary>Picks a picture of the page, then Browse for the new one, as the user does.</summary>
-    Private Function Prepare(folder As String, picture As Integer, newPicture As String) As Global.FBAEditor.FBAeditor
-        Dim editor = OpenEditor(folder)
+    Private Function Prepare(editor As Global.FBAEditor.FBAeditor, picture As Integer, newPicture As String) As Global.FBAEditor.FBAeditor
         Dim size = Ctl(Of Label)(editor, "PictureSize1")
         Dim shown = size.Text
         Ctl(Of ComboBox)(editor, "PictureBox").SelectedIndex = picture
@@ -17,7 +16,7 @@ Public Class ApplyPictureTests
         Dim folder = MakeTemplate()
         Dim newPicture = Path.Combine(Path.GetDirectoryName(folder), "newpic.gif")
         MakeGif(newPicture, 30, 150)
-        Dim editor = Prepare(folder, 1, newPicture)
+        Dim editor = Prepare(OpenEditor(folder), 1, newPicture)
         Ctl(Of CheckBox)(editor, "applyall").Checked = False
         Ctl(Of Button)(editor, "ApplyPicture").PerformClick()
         Assert.True(File.Exists(Path.Combine(folder, "newpic.gif")))
@@ -34,7 +33,7 @@ Public Class ApplyPictureTests
         Dim folder = MakeTemplate()
         Dim newPicture = Path.Combine(folder, "newlogo.gif")
         MakeGif(newPicture, 30, 150)
-        Dim editor = Prepare(folder, 1, newPicture)
+        Dim editor = Prepare(OpenEditor(folder), 1, newPicture)
         Ctl(Of Button)(editor, "ApplyPicture").PerformClick()
         Assert.True(File.Exists(newPicture))
         For Each page In {"logon.htm", "usr_pwd.htm"}
@@ -50,7 +49,7 @@ Public Class ApplyPictureTests
         Dim folder = MakeTemplate()
         Dim logo = Path.Combine(Path.GetDirectoryName(folder), "logo.gif")
         MakeGif(logo, 30, 150)
-        Dim editor = Prepare(folder, 0, logo)
+        Dim editor = Prepare(OpenEditor(folder), 0, logo)
         Dim question As String = Nothing
         Answer(Sub(form)
                    question = form.Text
@@ -66,6 +65,22 @@ Public Class ApplyPictureTests
             Assert.Contains("<img src=""" & Prefix & "logo.gif"" alt=""""><BR><img src=""" & Prefix & "lgnemptytop.gif"" alt="""">", text)
             Assert.DoesNotContain("lgntop.gif", text)
         Next
+        editor.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ApplyToAllPagesAfterAnotherFolderListsAndRewritesOnlyThisFolder()
+        Dim earlier = MakeTemplate()
+        MakeGif(Path.Combine(earlier, "lgntop.gif"), 100, 10)
+        Dim folder = MakeTemplate()
+        File.Delete(Path.Combine(folder, "usr_pwd.htm"))
+        Dim newPicture = Path.Combine(folder, "newlogo.gif")
+        MakeGif(newPicture, 30, 150)
+        Dim editor = Prepare(OpenEditor(folder, OpenEditor(earlier)), 1, newPicture)
+        Assert.Equal({"logon.htm"}, Ctl(Of ComboBox)(editor, "FBAFilescombo").Items.Cast(Of String)())
+        Ctl(Of Button)(editor, "ApplyPicture").PerformClick()
+        Assert.Contains(Prefix & "newlogo.gif", File.ReadAllText(Path.Combine(folder, "logon.htm")))
+        Assert.False(File.Exists(Path.Combine(folder, "usr_pwd.htm")))
         editor.Close()
     End Sub
 End Class

@@ -84,13 +84,18 @@ Module Driver
                End Sub)
     End Sub
 
-    Public Function OpenEditor(folder As String) As Global.FBAEditor.FBAeditor
-        Dim editor As New Global.FBAEditor.FBAeditor()
-        editor.Show()
+    ''' <summary>Source Dir on the folder, in a new editor or in one that already holds another folder.</summary>
+    Public Function OpenEditor(folder As String, Optional editor As Global.FBAEditor.FBAeditor = Nothing) As Global.FBAEditor.FBAeditor
+        If editor Is Nothing Then
+            editor = New Global.FBAEditor.FBAeditor()
+            editor.Show()
+        End If
+        Dim size = Ctl(Of Label)(editor, "PictureSize1")
+        Dim shown = size.Text
         ChooseFolder(folder)
         Ctl(Of Button)(editor, "SourceDir").PerformClick()
         ' The first picture loads in the background; a second load must not start before it ends.
-        WaitFor(Function() Char.IsDigit(Ctl(Of Label)(editor, "PictureSize1").Text.Last()))
+        WaitFor(Function() size.Text <> shown AndAlso Char.IsDigit(size.Text.Last()))
         Return editor
     End Function
 
