@@ -9,6 +9,10 @@ Public Class FBAeditor
     ''' read it. Slot 0 stays empty and slots run 1 to 50.
     ''' </summary>
     Private Stringtextvalue(50) As String
+    ''' <summary>
+    ''' The strings file key (with "=") of each Stringsbox item, in the same slots as Stringtextvalue.
+    ''' </summary>
+    Private Stringtextcaption(50) As String
     'Variables in code
     Dim FBAfilepath As String
     Dim FBApagetext As String
@@ -79,7 +83,7 @@ Public Class FBAeditor
             ReDim FBAfilescomboArray(50) ' Empty the pages of an earlier folder
             'Add all the files to an Array and a combo box
             Do While Len(Entry) > 0 And I < 101
-                If Not Entry = "." Or Entry = ".." Then
+                If Not (Entry = "." Or Entry = "..") Then
                     FBAfilescomboArray(I) = Entry
                     I += 1
                 End If
@@ -88,7 +92,7 @@ Public Class FBAeditor
             If I > 1 Then
                 FBAFilescombo.Items.Clear()
                 'Add all files to the combo box
-                For N As Integer = 1 To I
+                For N As Integer = 1 To I - 1
                     FBAFilescombo.Items.Add(FBAfilescomboArray(N))
                 Next
                 'Find the current default font in the CSS file
@@ -129,9 +133,11 @@ Public Class FBAeditor
                                  ByVal e As System.EventArgs) Handles changetext.Click
         'This will replace the selected text variable with the new text in the strings file
         Dim CurFileContent As String = My.Computer.FileSystem.ReadAllText(FBAstringspath)
-        ' Every occurrence of the old value in the strings file changes, including any other key
-        ' with the same text.
-        CurFileContent = Replace(CurFileContent, (Stringtextvalue(Stringsbox.SelectedIndex + 1)), (stringsvalue.Text))
+        ' Only the value on the first line with the selected key changes, as GenerateHTML read it.
+        ' The key itself and other lines keep their text.
+        Dim Key As String = Stringtextcaption(Stringsbox.SelectedIndex + 1)
+        Dim Keyline As String = System.Text.RegularExpressions.Regex.Match(CurFileContent, System.Text.RegularExpressions.Regex.Escape(Key) & "[^\r\n]*").Value
+        CurFileContent = Replace(CurFileContent, Keyline, Key & Replace(Mid(Keyline, Len(Key) + 1), (Stringtextvalue(Stringsbox.SelectedIndex + 1)), (stringsvalue.Text)))
         ' The file is deleted first because WriteAllText is called with append True. Without the
         ' delete, the new content would be added after the old. The file is written back as
         ' UTF-16.
@@ -174,7 +180,13 @@ Public Class FBAeditor
             tel = tel + 1
             L = System.Text.RegularExpressions.Regex.Matches(STR, RegEx).Count
         Loop
-        PictureBox.SelectedIndex = 0
+        If PictureBox.Items.Count > 0 Then
+            PictureBox.SelectedIndex = 0
+        Else
+            ' A page without pictures has none to replace.
+            NewPicButton.Enabled = False
+            ApplyPicture.Enabled = False
+        End If
 
     End Sub
 
@@ -248,13 +260,14 @@ Public Class FBAeditor
                 RecoredFound = 0
                 caption = TextVariableMarker(TextVarTargetNum) & MyMatch.Groups("text").Value & TextVariableend(TextVarTargetNum) & "="
                 'Adding text variables to the combo box
-                RecordCount = System.Text.RegularExpressions.Regex.Matches(FBAstringstext, caption).Count
+                RecordCount = System.Text.RegularExpressions.Regex.Matches(FBAstringstext, System.Text.RegularExpressions.Regex.Escape(caption)).Count
                 STR = caption
                 STR = Replace(STR, "L_", "")
                 STR = Replace(STR, "_Text", "")
                 STR = Replace(STR, "=", "")
                 STR = Replace(STR, "_", " ")
                 TextValue(Currentstring1) = STR
+                Stringtextcaption(Currentstring1) = caption
                 Stringsbox.Items.Add(TextValue(Currentstring1))
                 If RecordCount = 0 Then
                     foundtextvariable = ""
@@ -469,7 +482,7 @@ Public Class FBAeditor
         Entry = Dir(FBAFolder & "\nls\", FileAttribute.Directory)
         I = 1
         Do While Len(Entry) > 0 And I < 101
-            If Not Entry = "." Or Entry = ".." Then
+            If Not (Entry = "." Or Entry = "..") Then
                 LanguageArr(I) = Entry
                 I += 1
             End If
@@ -478,7 +491,7 @@ Public Class FBAeditor
         'Add to combo box 
         'there is one default so checking I = 1
         If I > 1 Then
-            For L = 1 To I
+            For L = 1 To I - 1
                 LanguagueCombo.Items.Add(LanguageArr(L))
             Next
         Else

@@ -83,4 +83,19 @@ Public Class ApplyPictureTests
         Assert.False(File.Exists(Path.Combine(folder, "usr_pwd.htm")))
         editor.Close()
     End Sub
+
+    <Fact>
+    Public Sub APageWithoutPicturesLoadsItsTextsAndLeavesNoPictureToReplace()
+        Dim folder = MakeTemplate()
+        Dim newPicture = Path.Combine(folder, "newlogo.gif")
+        MakeGif(newPicture, 30, 150)
+        Dim editor = Prepare(OpenEditor(folder), 0, newPicture)
+        File.WriteAllText(Path.Combine(folder, "usr_pwd.htm"), "<p>@@L_Password_Text</p>")
+        Ctl(Of ComboBox)(editor, "FBAFilescombo").SelectedItem = "usr_pwd.htm"
+        Assert.Equal("Password:", Ctl(Of TextBox)(editor, "stringsvalue").Text)
+        Assert.Empty(Ctl(Of ComboBox)(editor, "PictureBox").Items)
+        Assert.False(Ctl(Of Button)(editor, "NewPicButton").Enabled)
+        Assert.False(Ctl(Of Button)(editor, "ApplyPicture").Enabled)
+        editor.Close()
+    End Sub
 End Class

@@ -16,6 +16,7 @@ Module Driver
             "<img src=""" & Prefix & "lgntop.gif"" alt="""">" & vbCrLf &
             "<p>@@L_Title_Text</p>" & vbCrLf &
             "<label>@@L_User_Name_Text</label>" & vbCrLf &
+            "<p>@@L_Press_Ctrl+Alt+Del_Text</p>" & vbCrLf &
             "<span>@@ErrorText</span>" & vbCrLf &
             "<input type=""submit"" value=""@@L_Submit_Text"">" & vbCrLf &
             "<img src=""" & Prefix & "lgnbottom.gif"" alt="""">" & vbCrLf &
@@ -24,7 +25,7 @@ Module Driver
         File.WriteAllText(Path.Combine(folder, "usr_pwd.htm"), page.Replace("@@L_Title_Text", "@@L_Password_Text"))
         File.WriteAllText(Path.Combine(folder, "strings.txt"), "L_Title_Text=""Welcome""" & vbCrLf &
             "L_User_Name_Text=""User name:""" & vbCrLf & "L_Password_Text=""Password:""" & vbCrLf &
-            "ErrorText=""Try again""" & vbCrLf, Text.Encoding.Unicode)
+            "L_Press_Ctrl+Alt+Del_Text=""Press Ctrl+Alt+Del""" & vbCrLf & "ErrorText=""Try again""" & vbCrLf, Text.Encoding.Unicode)
         File.WriteAllText(Path.Combine(folder, "nls", "NL", "strings.txt"), "L_Title_Text=""Welkom""" & vbCrLf &
             "L_User_Name_Text=""Gebruikersnaam:""" & vbCrLf & "ErrorText=""Probeer opnieuw""" & vbCrLf, Text.Encoding.Unicode)
         File.WriteAllText(Path.Combine(folder, "logon_style.css"),

@@ -47,11 +47,12 @@ Public Class EditorJobs
     Public Sub LoadedPageNamesItsTextsAndPicturesAndWritesThePreviewCopies()
         Dim folder = MakeTemplate()
         Dim editor = OpenEditor(folder)
-        Assert.Equal({"Title", "User Name", "Submit", "ErrorText"}, Ctl(Of ComboBox)(editor, "Stringsbox").Items.Cast(Of String)())
+        Assert.Equal({"Title", "User Name", "Press Ctrl+Alt+Del", "Submit", "ErrorText"}, Ctl(Of ComboBox)(editor, "Stringsbox").Items.Cast(Of String)())
         Assert.Equal({"lgntop.gif", "lgnbottom.gif"}, Ctl(Of ComboBox)(editor, "PictureBox").Items.Cast(Of String)())
         Dim preview = File.ReadAllText(Path.Combine(folder, "tempfbapage.htm"))
         Assert.Contains("<p>Welcome</p>", preview)
         Assert.Contains("<label>User name:</label>", preview)
+        Assert.Contains("<p>Press Ctrl+Alt+Del</p>", preview)
         Assert.Contains("<span>Try again</span>", preview)
         Assert.Contains("value="""">", preview)
         Assert.Contains("<img src=""lgnbottom.gif""", preview)
@@ -78,9 +79,12 @@ Public Class EditorJobs
     Public Sub ChangeTextRewritesTheStringsFileAndThePreview()
         Dim folder = MakeTemplate()
         Dim editor = OpenEditor(folder)
-        Ctl(Of ComboBox)(editor, "Stringsbox").SelectedIndex = 1
-        Ctl(Of TextBox)(editor, "stringsvalue").Text = "Login name:"
-        Ctl(Of Button)(editor, "changetext").PerformClick()
+        ' The first value is also a word of another key, which the second change must leave as is.
+        For Each value In {"Title", "Login name:"}
+            Ctl(Of ComboBox)(editor, "Stringsbox").SelectedIndex = 1
+            Ctl(Of TextBox)(editor, "stringsvalue").Text = value
+            Ctl(Of Button)(editor, "changetext").PerformClick()
+        Next
         Dim strings = Path.Combine(folder, "strings.txt")
         Assert.Equal({&HFF, &HFE}, File.ReadAllBytes(strings).Take(2).Select(Function(b) CInt(b)))
         Assert.Contains("L_User_Name_Text=""Login name:""", File.ReadAllText(strings))
