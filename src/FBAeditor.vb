@@ -56,7 +56,7 @@ Public Class FBAeditor
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SourceDir.Click
+    Private Sub SourceDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SourceDir.Click
         'Select the directory that contains the forms based authentication pages
         Dim BrowseForFolder As New FolderBrowserDialog
         BrowseForFolder.Description = "Please select the folder where the FBA page is located. The Default is 'C:\Program Files\Microsoft ISA Server\CookieAuthTemplates\ISA\HTML'"
@@ -113,7 +113,7 @@ Public Class FBAeditor
         End If
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, _
+    Private Sub FBAFilescombo_SelectedIndexChanged(ByVal sender As System.Object, _
                                                ByVal e As System.EventArgs) Handles FBAFilescombo.SelectedIndexChanged
         'Load the current selected page
         loadpage()
@@ -462,7 +462,7 @@ Public Class FBAeditor
 
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
+    Private Sub PreviewButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
         'Preview the selected page
         PreviewWindow.WebBrowser1.Navigate(FBAtempfilepath)
         PreviewWindow.WebBrowser1.Refresh()
@@ -529,7 +529,7 @@ Public Class FBAeditor
 
     End Sub
 
-    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeDefaultFont.Click
+    Private Sub MakeDefaultFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MakeDefaultFont.Click
         'Save the selected font as the default font.
         FBAcsstext = My.Computer.FileSystem.ReadAllText(FBAcsspath)
         Dim NewfontText As String
@@ -571,9 +571,9 @@ Public Class FBAeditor
     End Sub
 
     ''' <summary>
-    ''' This handles FormClosing and removes the preview copies of the page and stylesheet.
+    ''' Removes the preview copies of the page and stylesheet.
     ''' </summary>
-    Private Sub FBAeditor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing
+    Private Sub FBAeditor_FormClosing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing
         If My.Computer.FileSystem.FileExists(FBAtempfilepath) Then
 
             My.Computer.FileSystem.DeleteFile _
