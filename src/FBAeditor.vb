@@ -8,11 +8,11 @@ Public Class FBAeditor
     ''' Slot N holds the value for Stringsbox item N-1, which is why SelectedIndex + 1 is used to
     ''' read it. Slot 0 stays empty and slots run 1 to 50.
     ''' </summary>
-    Private Stringtextvalue(50) As String
+    Private Stringtextvalue(ArrTop) As String
     ''' <summary>
     ''' The strings file key (with "=") of each Stringsbox item, in the same slots as Stringtextvalue.
     ''' </summary>
-    Private Stringtextcaption(50) As String
+    Private Stringtextcaption(ArrTop) As String
     'Variables in code
     Dim FBAfilepath As String
     Dim FBApagetext As String
@@ -32,7 +32,7 @@ Public Class FBAeditor
     ''' Filled from slot 1 upward. The apply-to-all loop stops at the first unset slot, because VB
     ''' compares an unset string as equal to "".
     ''' </summary>
-    Dim FBAfilescomboArray(50) As String
+    Dim FBAfilescomboArray(ArrTop) As String
 
     Public Sub loadpage()
 
@@ -80,7 +80,7 @@ Public Class FBAeditor
             ' because of On Error Resume Next.
             Entry = Dir(BrowseForFolder.SelectedPath & "\*.htm", FileAttribute.Directory)
             Dim I As Integer = 1
-            ReDim FBAfilescomboArray(50) ' Empty the pages of an earlier folder
+            ReDim FBAfilescomboArray(ArrTop) ' Empty the pages of an earlier folder
             'Add all the files to an Array and a combo box
             Do While Len(Entry) > 0 And I < 101
                 If Not (Entry = "." Or Entry = "..") Then
@@ -166,7 +166,7 @@ Public Class FBAeditor
         ' FBApagetext holds the same text that was just written to the temp page, so this count
         ' matches STR.
         L = System.Text.RegularExpressions.Regex.Matches(FBApagetext, RegEx).Count
-        Dim PictureText(50) As String
+        Dim PictureText(ArrTop) As String
         Dim tel As Integer = 0
         PictureBox.Items.Clear()
         Do While L <> 0
@@ -229,7 +229,7 @@ Public Class FBAeditor
         Dim Currentstring1, PictureTextcount, TextVarTargetNum, RecordCount, RecoredFound As Integer
         Dim STR As String
         Dim foundtextvariable As String
-        Dim TextValue(50) As String
+        Dim TextValue(ArrTop) As String
         Dim MyFile As System.IO.StreamReader
         Dim TextVariablestart(3) As String
         Dim TextVariableMarker(3) As String
@@ -473,7 +473,7 @@ Public Class FBAeditor
         'Check if there are multiple languages installed.
         Dim Entry As String
         Dim I, L As Integer
-        Dim LanguageArr(50) As String
+        Dim LanguageArr(ArrTop) As String
         On Error Resume Next
         LanguagueCombo.Items.Clear()
         LanguagueCombo.Items.Add("US")
