@@ -226,7 +226,7 @@ Public Class FBAeditor
         'Looks for text variables in the language strings file
         'Find all text variables in the selected page.
 
-        Dim Currentstring1, PictureTextcount, TextVarTargetNum, RecordCount, RecoredFound As Integer
+        Dim Currentstring, TextVariablecount, TextVarTargetNum, RecordCount, RecordFound As Integer
         Dim STR As String
         Dim foundtextvariable As String
         Dim TextValue(ArrTop) As String
@@ -247,17 +247,17 @@ Public Class FBAeditor
         TextVariableend(1) = "_Text"
         TextVariableend(2) = ""
         TextVarTargetNum = 0
-        Currentstring1 = 1
+        Currentstring = 1
         Stringsbox.Items.Clear()
         stringsvalue.Clear()
         Do While TextVarTargetNum <> 3
-            PictureTextcount = 0
-            PictureTextcount = System.Text.RegularExpressions.Regex.Matches(FBApagetext, TextVariablestart(TextVarTargetNum)).Count
-            Do While PictureTextcount <> 0
+            TextVariablecount = 0
+            TextVariablecount = System.Text.RegularExpressions.Regex.Matches(FBApagetext, TextVariablestart(TextVarTargetNum)).Count
+            Do While TextVariablecount <> 0
                 MyFile = File.OpenText(FBAstringspath)
                 MyMatch = System.Text.RegularExpressions.Regex.Match(FBApagetext, TextVariablestart(TextVarTargetNum))
                 foundtextvariable = ""
-                RecoredFound = 0
+                RecordFound = 0
                 caption = TextVariableMarker(TextVarTargetNum) & MyMatch.Groups("text").Value & TextVariableend(TextVarTargetNum) & "="
                 'Adding text variables to the combo box
                 RecordCount = System.Text.RegularExpressions.Regex.Matches(FBAstringstext, System.Text.RegularExpressions.Regex.Escape(caption)).Count
@@ -266,12 +266,12 @@ Public Class FBAeditor
                 STR = Replace(STR, "_Text", "")
                 STR = Replace(STR, "=", "")
                 STR = Replace(STR, "_", " ")
-                TextValue(Currentstring1) = STR
-                Stringtextcaption(Currentstring1) = caption
-                Stringsbox.Items.Add(TextValue(Currentstring1))
+                TextValue(Currentstring) = STR
+                Stringtextcaption(Currentstring) = caption
+                Stringsbox.Items.Add(TextValue(Currentstring))
                 If RecordCount = 0 Then
                     foundtextvariable = ""
-                    Stringtextvalue(Currentstring1) = foundtextvariable
+                    Stringtextvalue(Currentstring) = foundtextvariable
                     ' Each pass removes the matched token from the page text, even when the key is
                     ' missing and the value is empty. The match count drops by one or more, and
                     ' that is the only thing that ends this loop.
@@ -279,19 +279,19 @@ Public Class FBAeditor
                 Else
                     ' The strings file is reopened for each token, so the search always starts at
                     ' its first line. It stops at the first line that contains the key.
-                    Do Until RecordCount = 0 Or RecoredFound = 1
+                    Do Until RecordCount = 0 Or RecordFound = 1
                         foundtextvariable = MyFile.ReadLine
                         If InStr(foundtextvariable, caption) Then
                             foundtextvariable = Replace(foundtextvariable, caption, "")
                             foundtextvariable = Replace(foundtextvariable, """", "")
-                            Stringtextvalue(Currentstring1) = foundtextvariable
+                            Stringtextvalue(Currentstring) = foundtextvariable
                             FBApagetext = Replace(FBApagetext, "@@" & TextVariableMarker(TextVarTargetNum) & MyMatch.Groups("text").Value & TextVariableend(TextVarTargetNum), foundtextvariable)
-                            RecoredFound = 1
+                            RecordFound = 1
                         End If
                     Loop
                 End If
-                PictureTextcount = System.Text.RegularExpressions.Regex.Matches(FBApagetext, TextVariablestart(TextVarTargetNum)).Count
-                Currentstring1 = Currentstring1 + 1
+                TextVariablecount = System.Text.RegularExpressions.Regex.Matches(FBApagetext, TextVariablestart(TextVarTargetNum)).Count
+                Currentstring = Currentstring + 1
                 MyFile.Close()
             Loop
             TextVarTargetNum = TextVarTargetNum + 1
@@ -367,7 +367,7 @@ Public Class FBAeditor
 
     Private Sub ApplyPicture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyPicture.Click
         'Apply the new picture to the website and set the selected picture to the new picture
-        Dim temppicture As Integer = 1
+        Dim pagenumber As Integer = 1
         Dim currentasm As Assembly = System.Reflection.Assembly.GetExecutingAssembly
         Dim image As Bitmap
         Dim fbaeditpage As String
@@ -416,10 +416,10 @@ Public Class FBAeditor
         If applyall.Checked = True Then
             'Replace the image in all the pages
             'if the variable = Nothing then end of the array and we can exit the loop
-            Do While FBAfilescomboArray(temppicture) <> ""
-                fbaeditpage = FBAfilescomboArray(temppicture)
+            Do While FBAfilescomboArray(pagenumber) <> ""
+                fbaeditpage = FBAfilescomboArray(pagenumber)
                 editpicturehtml(fbaeditpage, lgntop)
-                temppicture += 1
+                pagenumber += 1
             Loop
         Else
             'Replace the image in only the selected page
