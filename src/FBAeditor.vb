@@ -22,12 +22,10 @@ Public Class FBAeditor
     Dim FBAcsstext As String
     Dim FBAstringspath As String
     Dim FBAstringstext As String
-    Dim Stringslanguage As String
     Dim FBAFolder As String
     Dim caption As String
     Dim FBADefaultFont As String
     Dim newpicturename As String
-    Dim newpicturepathname As String
     ''' <summary>
     ''' Filled from slot 1 upward. The apply-to-all loop stops at the first unset slot, because VB
     ''' compares an unset string as equal to "".
@@ -137,7 +135,7 @@ Public Class FBAeditor
         ' The key itself and other lines keep their text.
         Dim Key As String = Stringtextcaption(Stringsbox.SelectedIndex + 1)
         Dim Keyline As String = System.Text.RegularExpressions.Regex.Match(CurFileContent, System.Text.RegularExpressions.Regex.Escape(Key) & "[^\r\n]*").Value
-        CurFileContent = Replace(CurFileContent, Keyline, Key & Replace(Mid(Keyline, Len(Key) + 1), (Stringtextvalue(Stringsbox.SelectedIndex + 1)), (stringsvalue.Text)))
+        CurFileContent = Replace(CurFileContent, Keyline, Key & Replace(Mid(Keyline, Len(Key) + 1), Stringtextvalue(Stringsbox.SelectedIndex + 1), stringsvalue.Text))
         ' The file is deleted first because WriteAllText is called with append True. Without the
         ' delete, the new content would be added after the old. The file is written back as
         ' UTF-16.
@@ -157,7 +155,7 @@ Public Class FBAeditor
     Public Sub Findpicturesinpage(ByVal Pagename As String)
         'This will find all the pictures in the page and add them to the pictures combo box
         Dim STR As String
-        Dim L, PictureTextcount As Integer
+        Dim L As Integer
         Dim MyMatch As System.Text.RegularExpressions.Match
         ' The lazy match takes the path up to the first ".gif", so only gif images in img src tags
         ' are listed.
@@ -171,7 +169,6 @@ Public Class FBAeditor
         PictureBox.Items.Clear()
         Do While L <> 0
             MyMatch = System.Text.RegularExpressions.Regex.Match(STR, RegEx)
-            PictureTextcount = 0
             PictureText(tel) = MyMatch.Groups("text").Value & ".gif"
             PictureBox.Items.Add(PictureText(tel))
             ' Count -1 replaces every occurrence of this picture, not just the first. A gif used
@@ -251,7 +248,6 @@ Public Class FBAeditor
         Stringsbox.Items.Clear()
         stringsvalue.Clear()
         Do While TextVarTargetNum <> 3
-            TextVariablecount = 0
             TextVariablecount = System.Text.RegularExpressions.Regex.Matches(FBApagetext, TextVariablestart(TextVarTargetNum)).Count
             Do While TextVariablecount <> 0
                 MyFile = File.OpenText(FBAstringspath)
@@ -356,7 +352,6 @@ Public Class FBAeditor
         OpenDialog.Filter = "Gif (*.gif)|*.gif|JPG (*.jpg)|*.jpg|PNG (*.png)|*.png"
         If OpenDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             NewPicture.Text = OpenDialog.FileName
-            newpicturepathname = Path.GetDirectoryName(OpenDialog.FileName)
             newpicturename = Path.GetFileName(OpenDialog.FileName)
             PictureBox2.Enabled = True
             PictureBox2.ImageLocation = OpenDialog.FileName
@@ -395,9 +390,8 @@ Public Class FBAeditor
         lgntop = "no"
         If PictureBox.SelectedItem.ToString = "lgntop.gif" Then
             If MsgBox("Are you replacing the Top image with your logo?", MsgBoxStyle.Critical + MsgBoxStyle.Question + _
-              MsgBoxStyle.YesNo, "Image replace") = (MsgBoxResult.Yes) Then
+              MsgBoxStyle.YesNo, "Image replace") = MsgBoxResult.Yes Then
                 lgntop = "yes"
-                currentasm = System.Reflection.Assembly.GetExecutingAssembly
                 ' The resource name is the root namespace followed by the file name.
                 resourceStream = currentasm.GetManifestResourceStream("FBAEditor.lgnemptytop.gif")
                 If Not (resourceStream Is Nothing) Then
